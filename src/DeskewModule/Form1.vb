@@ -81,7 +81,7 @@ Partial Public Class Form1
         Dim cDataObj As IDataObject = Clipboard.GetDataObject()
 
         'DIB formatted data is available.
-        If cDataObj.GetDataPresent(DataFormats.Dib) Then
+        If cDataObj IsNot Nothing AndAlso cDataObj.GetDataPresent(DataFormats.Dib) Then
 
             ' Open Clipboard
 
