@@ -83,54 +83,68 @@ Partial Public Class Form1
         'DIB formatted data is available.
         If cDataObj IsNot Nothing AndAlso cDataObj.GetDataPresent(DataFormats.Dib) Then
 
-            ' Open Clipboard
-
-            WindowsApplication1.DeskewModule.Clipbrd.OpenClipboard(hwnd)
-
-            ' Get DIBHandle from Clipboard
-            DIBHandle = WindowsApplication1.DeskewModule.Clipbrd.GetClipboardData(vbCFDIB)
-
-            ' Init session (variable Name and Key must be filled in)
-            Session = WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Init("demo", "demo")
-
-            ' Call Skew Detection procedure
-
-            Angle = WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Detect(Session, DIBHandle, 5, 0.25, -1, 7)
-
-            ' DESKEW_Correct takes Integer flags, so each check box is mapped to 1 or 0.
-            If (CheckBox1.Checked) Then
-                Checkfill = 1
-            Else
-                Checkfill = 0
+            ' Open Clipboard, owned by this form so that SetClipboardData works after EmptyClipboard
+            hwnd = Me.Handle.ToInt32()
+            If WindowsApplication1.DeskewModule.Clipbrd.OpenClipboard(hwnd) = 0 Then
+                MsgBox("Clipboard is in use by another application !")
+                Exit Sub
             End If
 
-            If (CheckBox2.Checked) Then
-                CheckInterp = 1
-            Else
-                CheckInterp = 0
-            End If
+            Try
+                ' Get DIBHandle from Clipboard
+                DIBHandle = WindowsApplication1.DeskewModule.Clipbrd.GetClipboardData(vbCFDIB)
+
+                ' Init session (variable Name and Key must be filled in)
+                Session = WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Init("demo", "demo")
+                Try
+                    ' Call Skew Detection procedure
+
+                    Angle = WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Detect(Session, DIBHandle, 5, 0.25, -1, 7)
+
+                    ' DESKEW_Correct takes Integer flags, so each check box is mapped to 1 or 0.
+                    If (CheckBox1.Checked) Then
+                        Checkfill = 1
+                    Else
+                        Checkfill = 0
+                    End If
+
+                    If (CheckBox2.Checked) Then
+                        CheckInterp = 1
+                    Else
+                        CheckInterp = 0
+                    End If
 
 
-            ' Angle comes from a search limited to MaxAngle 5 with AngleAccuracy 0.25 and 7
-            ' edge pixels skipped. Exactly 0 leaves both the image and the clipboard
-            ' unchanged.
-            If Angle <> 0 Then
-                '  Call Skew Correction procedure
-                WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Correct(Session, DIBHandle, Angle, Checkfill, CheckInterp, 0)
-                ' All existing formats are removed so only the corrected DIB remains on the
-                ' clipboard.
-                dummy = WindowsApplication1.DeskewModule.Clipbrd.EmptyClipboard()
-                dummy = WindowsApplication1.DeskewModule.Clipbrd.SetClipboardData(vbCFDIB, DIBHandle)
-                ' Angle is shown as Detect returned it, in degrees, for example 1.25.
-                MsgBox("Image deskewed for  " & Angle & " degrees is available in clipboard !")
-            Else
-                MsgBox("Image don't need deskewing !")
-            End If
+                    ' Angle comes from a search limited to MaxAngle 5 with AngleAccuracy 0.25 and 7
+                    ' edge pixels skipped. Exactly 0 leaves both the image and the clipboard
+                    ' unchanged.
+                    If Angle <> 0 Then
+                        '  Call Skew Correction procedure
+                        WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Correct(Session, DIBHandle, Angle, Checkfill, CheckInterp, 0)
+                        ' EmptyClipboard frees DIBHandle, which the clipboard owns, so the corrected DIB
+                        ' is first copied into a new moveable (2, GMEM_MOVEABLE) block.
+                        Dim DIBCopy As Integer = WindowsApplication1.DeskewModule.Clipbrd.GlobalAlloc(2, WindowsApplication1.DeskewModule.Clipbrd.GlobalSize(DIBHandle))
+                        WindowsApplication1.DeskewModule.Clipbrd.CopyMemory(WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBCopy), WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBHandle), WindowsApplication1.DeskewModule.Clipbrd.GlobalSize(DIBHandle))
+                        WindowsApplication1.DeskewModule.Clipbrd.GlobalUnlock(DIBHandle)
+                        WindowsApplication1.DeskewModule.Clipbrd.GlobalUnlock(DIBCopy)
+                        ' All existing formats are removed so only the corrected DIB remains on the
+                        ' clipboard.
+                        dummy = WindowsApplication1.DeskewModule.Clipbrd.EmptyClipboard()
+                        dummy = WindowsApplication1.DeskewModule.Clipbrd.SetClipboardData(vbCFDIB, DIBCopy)
+                        ' Angle is shown as Detect returned it, in degrees, for example 1.25.
+                        MsgBox("Image deskewed for  " & Angle & " degrees is available in clipboard !")
+                    Else
+                        MsgBox("Image don't need deskewing !")
+                    End If
 
-            '  Done session
-            WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Done(Session)
-            ' Close Clipboard
-            WindowsApplication1.DeskewModule.Clipbrd.CloseClipboard()
+                Finally
+                    '  Done session
+                    WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Done(Session)
+                End Try
+            Finally
+                ' Close Clipboard
+                WindowsApplication1.DeskewModule.Clipbrd.CloseClipboard()
+            End Try
         Else
             ' Reached when the clipboard holds no DIB format, so the native library is never
             ' called.
