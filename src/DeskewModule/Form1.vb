@@ -123,8 +123,9 @@ Partial Public Class Form1
                         WindowsApplication1.DeskewModule.DeskewModule.DESKEW_Correct(Session, DIBHandle, Angle, Checkfill, CheckInterp, 0)
                         ' EmptyClipboard frees DIBHandle, which the clipboard owns, so the corrected DIB
                         ' is first copied into a new moveable (2, GMEM_MOVEABLE) block.
-                        Dim DIBCopy As Integer = WindowsApplication1.DeskewModule.Clipbrd.GlobalAlloc(2, WindowsApplication1.DeskewModule.Clipbrd.GlobalSize(DIBHandle))
-                        WindowsApplication1.DeskewModule.Clipbrd.CopyMemory(WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBCopy), WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBHandle), WindowsApplication1.DeskewModule.Clipbrd.GlobalSize(DIBHandle))
+                        Dim DIBSize As Integer = WindowsApplication1.DeskewModule.Clipbrd.GlobalSize(DIBHandle)
+                        Dim DIBCopy As Integer = WindowsApplication1.DeskewModule.Clipbrd.GlobalAlloc(2, DIBSize)
+                        WindowsApplication1.DeskewModule.Clipbrd.CopyMemory(WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBCopy), WindowsApplication1.DeskewModule.Clipbrd.GlobalLock(DIBHandle), DIBSize)
                         WindowsApplication1.DeskewModule.Clipbrd.GlobalUnlock(DIBHandle)
                         WindowsApplication1.DeskewModule.Clipbrd.GlobalUnlock(DIBCopy)
                         ' All existing formats are removed so only the corrected DIB remains on the
